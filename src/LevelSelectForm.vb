@@ -135,8 +135,10 @@ Public Class LevelSelectForm
                     NoSelectPic(i).Image = PictureDraw.MonotoneEffect(LevelSelectPic(i).Image, 0)
                     NoSelectPic(i).Visible = True
                     LevelSelectPic(i).Visible = False
+                Else
+                    '以外は全て表示（超難しいを誰もけーていないので）
+                    LevelSelectPic(i).Visible = True
                 End If
-                '以外は全て表示（超難しいを誰もけーていないので）
             End If
         Next
 

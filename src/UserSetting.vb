@@ -17,6 +17,14 @@ Public Class UserSetting
     Public TrueEndFlag(2) As Boolean
 
 End Class
+
+''' <summary>
+''' The player's progress, read at the start from the save-data file.
+''' </summary>
+Public Class SaveData
+    Public GameClearFlag As Boolean
+    Public ExtraPlayFlag As Boolean
+End Class
 Public Class XmlSerialize
 
     Public Shared Sub U_Serialize(ByVal FilePath As String, ByVal us As UserSetting)
