@@ -42,9 +42,9 @@ Public Class XmlSerialize
     Public Shared Sub U_DeSerialize(ByVal FilePath As String, ByRef us As UserSetting)
         Dim sex As New Serialization.XmlSerializer(GetType(UserSetting))
         ' FileMode.Open throws if the file does not exist.
-        Dim sr As New FileStream(FilePath, FileMode.Open)
-        us = CType(sex.Deserialize(sr), UserSetting)
-        sr.Close()
+        Using sr As New FileStream(FilePath, FileMode.Open)
+            us = CType(sex.Deserialize(sr), UserSetting)
+        End Using
     End Sub
 
     Public Shared Sub S_Serialize(ByVal FilePath As String, ByVal sd As SaveData)
@@ -56,8 +56,8 @@ Public Class XmlSerialize
 
     Public Shared Sub S_DeSerialize(ByVal FilePath As String, ByRef sd As SaveData)
         Dim sex As New Serialization.XmlSerializer(GetType(SaveData))
-        Dim sr As New FileStream(FilePath, FileMode.Open)
-        sd = CType(sex.Deserialize(sr), SaveData)
-        sr.Close()
+        Using sr As New FileStream(FilePath, FileMode.Open)
+            sd = CType(sex.Deserialize(sr), SaveData)
+        End Using
     End Sub
 End Class

@@ -10,6 +10,14 @@ Public Class TittleFormTests
         Assert.Equal(-500, t.uSetting.BGMVolume)
         Assert.True(t.GameClearFlag)
         Assert.True(t.ExtraPlayFlag)
+
+        '壊れたファイルを読んだ後も同じパスに保存できる
+        IO.File.WriteAllText(t.UserSettingPath, "<UserSetting><BGMVol")
+        IO.File.WriteAllText(t.SaveDataPath, "<SaveData><GameClear")
+        Assert.Throws(Of InvalidOperationException)(Sub() XmlSerialize.U_DeSerialize(t.UserSettingPath, New UserSetting))
+        Assert.Throws(Of InvalidOperationException)(Sub() XmlSerialize.S_DeSerialize(t.SaveDataPath, New SaveData))
+        XmlSerialize.U_Serialize(t.UserSettingPath, New UserSetting)
+        XmlSerialize.S_Serialize(t.SaveDataPath, New SaveData)
     End Sub
 End Class
 
