@@ -200,7 +200,7 @@ Public Class LevelSelectForm
 
         Dim sr As System.IO.StreamReader
         Dim key As String
-        Dim Flag As Boolean = False
+        Dim InLevelSelect As Boolean = False
 
         'StreamReaderの作成
         sr = New System.IO.StreamReader( _
@@ -214,9 +214,9 @@ Public Class LevelSelectForm
 
             ' Every line up to and including "<level_select>" is skipped, so other sections of the
             ' same file are never parsed.
-            If Flag = False Then
+            If InLevelSelect = False Then
                 If READ_Data = "<level_select>" Then
-                    Flag = True
+                    InLevelSelect = True
                 End If
                 Continue While
             Else
@@ -227,18 +227,18 @@ Public Class LevelSelectForm
             End If
 
             '文字列からセミコロンを検索
-            Dim colonIndex As Integer = READ_Data.IndexOf(";")
+            Dim semicolonIndex As Integer = READ_Data.IndexOf(";")
 
         ' After the start tag, a line without ';' is skipped unless it is the end tag, which stops
         ' reading. If no end tag appears, reading runs to the end of the file.
-        If colonIndex > -1 Then
+        If semicolonIndex > -1 Then
             'セミコロンが含まれている場合
             '項目名と値に分ける
             Dim value As String = _
-                READ_Data.Substring(colonIndex + 1)
+                READ_Data.Substring(semicolonIndex + 1)
             ' Only the first ';' splits the line, so "easy_msg;a;b" gives key "easy_msg" and value
             ' "a;b". Keys not listed below are ignored, and a repeated key keeps its last value.
-            key = READ_Data.Remove(colonIndex)
+            key = READ_Data.Remove(semicolonIndex)
 
             Select Case key
                 Case "bg_img"

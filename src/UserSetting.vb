@@ -28,10 +28,10 @@ End Class
 Public Class XmlSerialize
 
     Public Shared Sub U_Serialize(ByVal FilePath As String, ByVal us As UserSetting)
-        Dim sex As New Serialization.XmlSerializer(GetType(UserSetting))
+        Dim serializer As New Serialization.XmlSerializer(GetType(UserSetting))
         ' FileMode.Create overwrites any existing file at this path.
         Dim sw As New FileStream(FilePath, FileMode.Create)
-        sex.Serialize(sw, us)
+        serializer.Serialize(sw, us)
         sw.Close()
     End Sub
 
@@ -40,24 +40,24 @@ Public Class XmlSerialize
     ''' such as VersionInfo 100.
     ''' </summary>
     Public Shared Sub U_DeSerialize(ByVal FilePath As String, ByRef us As UserSetting)
-        Dim sex As New Serialization.XmlSerializer(GetType(UserSetting))
+        Dim serializer As New Serialization.XmlSerializer(GetType(UserSetting))
         ' FileMode.Open throws if the file does not exist.
         Using sr As New FileStream(FilePath, FileMode.Open)
-            us = CType(sex.Deserialize(sr), UserSetting)
+            us = CType(serializer.Deserialize(sr), UserSetting)
         End Using
     End Sub
 
     Public Shared Sub S_Serialize(ByVal FilePath As String, ByVal sd As SaveData)
-        Dim sex As New Serialization.XmlSerializer(GetType(SaveData))
+        Dim serializer As New Serialization.XmlSerializer(GetType(SaveData))
         Dim sw As New FileStream(FilePath, FileMode.Create)
-        sex.Serialize(sw, sd)
+        serializer.Serialize(sw, sd)
         sw.Close()
     End Sub
 
     Public Shared Sub S_DeSerialize(ByVal FilePath As String, ByRef sd As SaveData)
-        Dim sex As New Serialization.XmlSerializer(GetType(SaveData))
+        Dim serializer As New Serialization.XmlSerializer(GetType(SaveData))
         Using sr As New FileStream(FilePath, FileMode.Open)
-            sd = CType(sex.Deserialize(sr), SaveData)
+            sd = CType(serializer.Deserialize(sr), SaveData)
         End Using
     End Sub
 End Class
